@@ -94,4 +94,36 @@ Public Class frmEncrypt
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' 入力ファイルと出力先を確認し、IInfo、OInfo、WInfoを設定する
+    ''' </summary>
+    Private Function Check() As Boolean
+
+        If txtInput.Text.Length = 0 Then
+            MSG.ID = "E_003"
+        ElseIf txtOutput.Text.Length = 0 Then
+            MSG.ID = "E_004"
+        Else
+            IInfo = New FileInfo(txtInput.Text)
+            OInfo = New FileInfo(txtOutput.Text)
+
+            If PathCheck(IInfo.Path) <> 2 Then
+                MSG.ID = "E_005"
+            ElseIf Array.IndexOf(New String() {FILE_SYUTOKU, FILE_HOUSYU, FILE_KISO, FILE_SYOYO}, UCase(IInfo.Name)) < 0 Then
+                MSG.ID = "E_006"
+            ElseIf PathCheck(OInfo.Path) = 2 Then
+                MSG.ID = "E_007"
+            ElseIf PathCheck(OInfo.Path) = 3 Then
+                MSG.ID = "E_008"
+            Else
+                WInfo = New FileInfo(System.IO.Path.Combine(OInfo.Path, IInfo.Name))
+                Return True
+            End If
+        End If
+
+        MSG.Show()
+        Return False
+
+    End Function
 End Class

@@ -2,6 +2,8 @@ Public NotInheritable Class frmSplash
 
     '　閉じる
     Private Sub frmSplash_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        '表示を反映させる（Monoでは表示される前に閉じられるため）
+        Application.DoEvents()
         '再描画
         Me.Refresh()
         'スレッドを一時停止
