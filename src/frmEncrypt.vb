@@ -17,7 +17,8 @@ Public Class frmEncrypt
             ofd.FileName = ""
         End If
 
-        ofd.Filter = "ＣＳＶ ファイル (*.csv)|*.csv"
+        ' Monoでは拡張子の大文字・小文字が区別されるため、両方を指定する
+        ofd.Filter = "ＣＳＶ ファイル (*.csv)|*.csv;*.CSV"
         ofd.FilterIndex = 1
         ofd.CheckFileExists = True
         ofd.CheckPathExists = True

@@ -3,7 +3,8 @@ Imports System.IO
 Public Class BrowseTests
     Implements IDisposable
 
-    Private ReadOnly Work As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+    ' Below the home folder, since Mono's folder picker opens at a folder only there.
+    Private ReadOnly Work As String = Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), Path.GetRandomFileName())).FullName
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Work, True)
@@ -31,17 +32,21 @@ Public Class BrowseTests
         File.WriteAllText(Path.Combine(Work, FILE_SYUTOKU), "1")
         File.WriteAllText(Path.Combine(Work, FILE_HOUSYU), "2")
         Dim shownName As String = Nothing
+        Dim listed As New List(Of String)
 
         Dim chosen As String = Browse(Function(f) f.txtInput, Function(f) f.btnInput, Path.Combine(Work, FILE_SYUTOKU),
                                       Sub(dialog)
-                                          ' A bare name is looked up in the folder that the dialog shows.
-                                          Dim name As ComboBox = Driver.Find(Of ComboBox)(dialog, FILE_SYUTOKU)
-                                          shownName = name.Text
-                                          name.Text = FILE_HOUSYU
+                                          shownName = Driver.Find(Of ComboBox)(dialog, FILE_SYUTOKU)?.Text
+                                          Dim files As ListView = Driver.Find(Of ListView)(dialog)
+                                          For Each item As ListViewItem In files.Items
+                                              listed.Add(item.Text)
+                                          Next
+                                          files.Items.Cast(Of ListViewItem)().First(Function(item) item.Text = FILE_HOUSYU).Selected = True
                                           DirectCast(dialog.AcceptButton, Button).PerformClick()
                                       End Sub)
 
         Assert.Equal(FILE_SYUTOKU, shownName)
+        Assert.Equal({FILE_HOUSYU, FILE_SYUTOKU}, listed.OrderBy(Function(name) name))
         Assert.Equal(Path.Combine(Work, FILE_HOUSYU), chosen)
     End Sub
 
@@ -52,9 +57,6 @@ Public Class BrowseTests
         Dim chosen As String = Browse(Function(f) f.txtOutput, Function(f) f.btnOutput, folder,
                                       Sub(dialog)
                                           Dim tree As TreeView = Driver.Find(Of TreeView)(dialog)
-                                          For Each c As Control In dialog.Controls : Console.WriteLine("ctl " & c.GetType().FullName & " " & c.Text) : Next
-                                          Console.WriteLine("tree " & (tree Is Nothing) & " " & (tree.SelectedNode Is Nothing) & " " & (dialog.AcceptButton Is Nothing))
-                                          Console.WriteLine("sel " & tree.SelectedNode.Text & " " & tree.SelectedNode.FullPath)
                                           tree.SelectedNode.Expand()
                                           tree.SelectedNode = tree.SelectedNode.Nodes(0)
                                           DirectCast(dialog.AcceptButton, Button).PerformClick()

@@ -70,7 +70,7 @@ Friend Class Driver
     End Sub
 
     Private Sub RunHere(ByVal act As Action)
-        Dim deadline As Date = Now.AddSeconds(30)
+        Dim deadline As Date = Now.AddSeconds(20)
         Using timer As New Windows.Forms.Timer With {.Interval = 100}
             AddHandler timer.Tick, Sub() Tick(deadline)
             timer.Start()
@@ -93,8 +93,9 @@ Friend Class Driver
         Catch ex As Exception
             Failure = ex
         End Try
-        ' A failed step or a window that no step answers in time is cancelled, so that the run ends.
-        If Failure IsNot Nothing OrElse Now > deadline Then top.DialogResult = DialogResult.Cancel
+        ' A failed step, or a window that no step answers in time, fails the run and is cancelled so that it ends.
+        If Failure Is Nothing AndAlso Now > deadline Then Failure = New TimeoutException("Nothing answered the window " & top.Text)
+        If Failure IsNot Nothing Then top.DialogResult = DialogResult.Cancel
     End Sub
 
     ''' <summary>The first control of type T within parent whose text is text, or any where text is Nothing.</summary>
