@@ -113,13 +113,16 @@ Public Class frmEncrypt
                 MSG.ID = "E_005"
             ElseIf Array.IndexOf(New String() {FILE_SYUTOKU, FILE_HOUSYU, FILE_KISO, FILE_SYOYO}, UCase(IInfo.Name)) < 0 Then
                 MSG.ID = "E_006"
-            ElseIf PathCheck(OInfo.Path) = 2 Then
-                MSG.ID = "E_007"
-            ElseIf PathCheck(OInfo.Path) = 3 Then
-                MSG.ID = "E_008"
             Else
-                WInfo = New FileInfo(System.IO.Path.Combine(OInfo.Path, IInfo.Name))
-                Return True
+                Select Case PathCheck(OInfo.Path)
+                    Case 2
+                        MSG.ID = "E_007"
+                    Case 3
+                        MSG.ID = "E_008"
+                    Case Else
+                        WInfo = New FileInfo(System.IO.Path.Combine(OInfo.Path, IInfo.Name))
+                        Return True
+                End Select
             End If
         End If
 
