@@ -16,7 +16,8 @@ Public NotInheritable Class frmSplash
         Me.lblVersion.Text = "Version " & String.Format("{0}.{1:00}.{2:0000}", My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Revision)
         Me.lblCompanyProduct.Text = My.Application.Info.CompanyName
         Me.lblProductName.Text = My.Application.Info.ProductName
-        Me.lblCompany.Text = My.Application.Info.Copyright
+        Me.lblCompany.Text = My.Application.Info.CompanyName
+        Me.lblCopyright.Text = My.Application.Info.Copyright
         '警告
         Me.lblWarning.Text = "この製品は、日本国著作権法および国際条約により保護されています。" & _
                                    "この製品の全部または一部を無断で複製したり､無断で複製物を頒布すると､" & _

@@ -62,6 +62,7 @@ Module modEncrypt
         Dim encryptoStream As CryptoStream = Nothing
         Dim buff As Byte() = Nothing
         Dim readSize As Integer = 0
+        Dim flushFailed As Boolean = False
         Dim ex As Exception
         '　上書き確認
 
@@ -153,6 +154,7 @@ Module modEncrypt
         Try
             If Not encryptoStream Is Nothing Then encryptoStream.Close()
         Catch ex
+            flushFailed = True
         End Try
         Try
             If Not encryptor Is Nothing Then encryptor.Dispose()
@@ -169,7 +171,20 @@ Module modEncrypt
         Try
             If Not fsOut Is Nothing Then fsOut.Close()
         Catch ex
+            flushFailed = True
         End Try
+
+        '　最終ブロックを書き込めなかった（容量不足など）場合は出力ファイルを削除する
+        If flushFailed Then
+            Try
+                Kill(WInfo.Path)
+            Catch ex
+            End Try
+
+            MSG.ID = "E_011"
+            MSG.Show()
+            Exit Sub
+        End If
 
         MSG.ID = "I_001"
         MSG.Show()

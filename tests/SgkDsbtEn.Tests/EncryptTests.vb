@@ -103,6 +103,15 @@ Public Class EncryptTests
         Dim blocked As String = Directory.CreateDirectory(Path.Combine(Output, FILE_KISO)).FullName
         seen = Encrypt(DataFile(FILE_KISO), Output, DialogResult.OK, DialogResult.OK)
         Assert.Equal("出力ファイル（" & blocked & "）が作成できません。", seen(1))
+
+        ' A full disk: the last block cannot be written when the output is closed.
+        Dim full As String = Path.Combine(Output, FILE_HOUSYU)
+        Process.Start("ln", "-s /dev/full " & full).WaitForExit()
+        Dim small As String = Path.Combine(Work, FILE_HOUSYU)
+        IO.File.WriteAllText(small, "1,申請者1,1000")
+        seen = Encrypt(small, Output, DialogResult.OK, DialogResult.OK, DialogResult.OK)
+        Assert.StartsWith("暗号化に失敗しました。", seen(2))
+        Assert.False(IO.File.Exists(full))
     End Sub
 
 End Class
