@@ -55,7 +55,7 @@ Module modEncrypt
     End Sub
 
     Public Sub Encrypt()
-        Dim rijndael As Object = Nothing
+        Dim rijndael As RijndaelManaged = Nothing
         Dim fsOut As FileStream = Nothing
         Dim fsIn As FileStream = Nothing
         Dim encryptor As ICryptoTransform = Nothing
