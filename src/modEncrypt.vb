@@ -62,7 +62,7 @@ Module modEncrypt
         Dim encryptoStream As CryptoStream = Nothing
         Dim buff As Byte() = Nothing
         Dim readSize As Integer = 0
-        Dim flushFailed As Boolean = False
+        Dim failed As Boolean = False
         Dim ex As Exception
         '　上書き確認
 
@@ -115,37 +115,9 @@ Module modEncrypt
                     Exit Do
                 End If
             Catch ex
-                'キャンセル処理
-                buff = Nothing
-
-                Try
-                    If Not encryptoStream Is Nothing Then encryptoStream.Close()
-                Catch ex
-                End Try
-                Try
-                    If Not encryptor Is Nothing Then encryptor.Dispose()
-                Catch ex
-                End Try
-                Try
-                    If Not rijndael Is Nothing Then rijndael.Dispose()
-                Catch ex
-                End Try
-                Try
-                    If Not fsIn Is Nothing Then fsIn.Close()
-                Catch ex
-                End Try
-                Try
-                    If Not fsOut Is Nothing Then fsOut.Close()
-                Catch ex
-                End Try
-                Try
-                    Kill(WInfo.Path)
-                Catch ex
-                End Try
-
-                MSG.ID = "E_011"
-                MSG.Show()
-                Exit Sub
+                'キャンセル処理（出力ファイルは解放後に削除する）
+                failed = True
+                Exit Do
             End Try
         Loop
 
@@ -154,7 +126,7 @@ Module modEncrypt
         Try
             If Not encryptoStream Is Nothing Then encryptoStream.Close()
         Catch ex
-            flushFailed = True
+            failed = True
         End Try
         Try
             If Not encryptor Is Nothing Then encryptor.Dispose()
@@ -171,11 +143,11 @@ Module modEncrypt
         Try
             If Not fsOut Is Nothing Then fsOut.Close()
         Catch ex
-            flushFailed = True
+            failed = True
         End Try
 
-        '　最終ブロックを書き込めなかった（容量不足など）場合は出力ファイルを削除する
-        If flushFailed Then
+        '　暗号化または最終ブロックの書き込み（容量不足など）に失敗した場合は出力ファイルを削除する
+        If failed Then
             Try
                 Kill(WInfo.Path)
             Catch ex
